@@ -13,6 +13,30 @@ namespace MultiVideoPlayerLib {
     [InterfaceType(((short)(2)))]
     public interface _DMultiVideoPlayer {
         
+        [DispId(-520)]
+        Appearance Appearance { get; set; }
+        
+        /// <summary>
+        /// An OLE colour; the wrapper converts it to and from a Color.
+        /// </summary>
+        [DispId(-501)]
+        uint BackColor { get; set; }
+        
+        [DispId(1)]
+        bool XAspectRatio { get; set; }
+        
+        [DispId(2)]
+        bool XMute { get; set; }
+        
+        [DispId(3)]
+        bool XLoop { get; set; }
+        
+        [DispId(4)]
+        string XLicenseKey { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(5)]
+        int XEffectSpeed { get; set; }
+        
         [DispId(6)]
         [return: MarshalAs(UnmanagedType.BStr)]
         string GetDurationHHMMSS();
@@ -190,34 +214,61 @@ namespace MultiVideoPlayerLib {
     }
 
     /// <summary>
-    /// Delegate types matching each event signature; ComVisible(false) keeps them out of anything
-    /// exported to COM, and TypeLibType 16 marks them hidden.
+    /// The player's coclass interface: the type library's default interface together with its
+    /// events, created as MultiVideoPlayerClass.
     /// </summary>
+    [ComImport()]
+    [Guid("6AAA7559-E8CC-4CB0-B860-B730B8050F0E")]
+    [CoClass(typeof(MultiVideoPlayerClass))]
+    public interface MultiVideoPlayer : _DMultiVideoPlayer, _DMultiVideoPlayerEvents_Event {
+    }
+
+    /// <summary>
+    /// The .NET events of _DMultiVideoPlayerEvents; ComEventInterface joins them to the event
+    /// provider, which advises a sink on the control's connection point for each handler.
+    /// </summary>
+    [ComEventInterface(typeof(_DMultiVideoPlayerEvents), typeof(_DMultiVideoPlayerEvents_EventProvider))]
     [TypeLibType(((short)(16)))]
+    [ComVisible(false)]
+    public interface _DMultiVideoPlayerEvents_Event {
+        
+        event _DMultiVideoPlayerEvents_OnFinishEventHandler OnFinish;
+        
+        event _DMultiVideoPlayerEvents_OnPlayingEventHandler OnPlaying;
+        
+        event _DMultiVideoPlayerEvents_MouseUpEventHandler MouseUp;
+        
+        event _DMultiVideoPlayerEvents_MouseMoveEventHandler MouseMove;
+        
+        event _DMultiVideoPlayerEvents_MouseDownEventHandler MouseDown;
+        
+        event _DMultiVideoPlayerEvents_DblClickEventHandler DblClick;
+        
+        event _DMultiVideoPlayerEvents_ClickEventHandler Click;
+    }
+
+    /// <summary>
+    /// Delegate types matching each event signature; ComVisible(false) keeps them out of anything
+    /// exported to COM.
+    /// </summary>
     [ComVisible(false)]
     public delegate void _DMultiVideoPlayerEvents_ClickEventHandler();
     
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void _DMultiVideoPlayerEvents_DblClickEventHandler();
     
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void _DMultiVideoPlayerEvents_MouseDownEventHandler(short Button, short Shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
     
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void _DMultiVideoPlayerEvents_MouseMoveEventHandler(short Button, short Shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
     
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void _DMultiVideoPlayerEvents_MouseUpEventHandler(short Button, short Shift, [ComAliasName("stdole.OLE_XPOS_PIXELS")] int x, [ComAliasName("stdole.OLE_YPOS_PIXELS")] int y);
     
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void _DMultiVideoPlayerEvents_OnFinishEventHandler();
     
-    [TypeLibType(((short)(16)))]
     [ComVisible(false)]
     public delegate void _DMultiVideoPlayerEvents_OnPlayingEventHandler();
 }

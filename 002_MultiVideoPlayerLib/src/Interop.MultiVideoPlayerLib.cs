@@ -149,8 +149,12 @@ namespace MultiVideoPlayerLib
                         {
                             // The connection point is released only after Unadvise has been called
                             // on it for the last cookie. If these steps were swapped, Unadvise
-                            // would run on a released object.
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            // would run on a released object. A managed connection point is no COM
+                            // object and has no reference count: dropping it below releases it.
+                            if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                            {
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            }
                             m_ConnectionPoint = null;
                             // After this line the helper list is null until the next add_ call. A
                             // remove_ call made in that window reads Count on a null list.
@@ -213,7 +217,10 @@ namespace MultiVideoPlayerLib
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         if ((count == 1))
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                            {
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            }
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -272,7 +279,10 @@ namespace MultiVideoPlayerLib
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         if ((count == 1))
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                            {
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            }
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -331,7 +341,10 @@ namespace MultiVideoPlayerLib
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         if ((count == 1))
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                            {
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            }
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -390,7 +403,10 @@ namespace MultiVideoPlayerLib
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         if ((count == 1))
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                            {
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            }
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -449,7 +465,10 @@ namespace MultiVideoPlayerLib
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         if ((count == 1))
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                            {
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            }
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -508,7 +527,10 @@ namespace MultiVideoPlayerLib
                         m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                         if ((count == 1))
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            if (System.Runtime.InteropServices.Marshal.IsComObject(m_ConnectionPoint))
+                            {
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                            }
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -544,6 +566,55 @@ namespace MultiVideoPlayerLib
             // that same finalizer a second time.
             typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             System.GC.SuppressFinalize(this);
+        }
+    }
+
+    /// <summary>
+    /// The events of _DMultiVideoPlayerEvents_Event, each handed on to its add_ and remove_ method.
+    /// </summary>
+    internal sealed partial class _DMultiVideoPlayerEvents_EventProvider
+    {
+        
+        event _DMultiVideoPlayerEvents_OnFinishEventHandler _DMultiVideoPlayerEvents_Event.OnFinish
+        {
+            add { this.add_OnFinish(value); }
+            remove { this.remove_OnFinish(value); }
+        }
+        
+        event _DMultiVideoPlayerEvents_OnPlayingEventHandler _DMultiVideoPlayerEvents_Event.OnPlaying
+        {
+            add { this.add_OnPlaying(value); }
+            remove { this.remove_OnPlaying(value); }
+        }
+        
+        event _DMultiVideoPlayerEvents_MouseUpEventHandler _DMultiVideoPlayerEvents_Event.MouseUp
+        {
+            add { this.add_MouseUp(value); }
+            remove { this.remove_MouseUp(value); }
+        }
+        
+        event _DMultiVideoPlayerEvents_MouseMoveEventHandler _DMultiVideoPlayerEvents_Event.MouseMove
+        {
+            add { this.add_MouseMove(value); }
+            remove { this.remove_MouseMove(value); }
+        }
+        
+        event _DMultiVideoPlayerEvents_MouseDownEventHandler _DMultiVideoPlayerEvents_Event.MouseDown
+        {
+            add { this.add_MouseDown(value); }
+            remove { this.remove_MouseDown(value); }
+        }
+        
+        event _DMultiVideoPlayerEvents_DblClickEventHandler _DMultiVideoPlayerEvents_Event.DblClick
+        {
+            add { this.add_DblClick(value); }
+            remove { this.remove_DblClick(value); }
+        }
+        
+        event _DMultiVideoPlayerEvents_ClickEventHandler _DMultiVideoPlayerEvents_Event.Click
+        {
+            add { this.add_Click(value); }
+            remove { this.remove_Click(value); }
         }
     }
 
@@ -706,6 +777,85 @@ namespace MultiVideoPlayerLib
     [System.Runtime.InteropServices.GuidAttribute("BF41F365-8F04-4FAC-8291-9891A57CC0A3")]
     public class MultiVideoPlayerClass : _DMultiVideoPlayer, MultiVideoPlayer, _DMultiVideoPlayerEvents_Event
     {
+        
+        [System.Runtime.InteropServices.DispIdAttribute(-520)]
+        public virtual extern MultiVideoPlayerLib.Appearance Appearance
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(-520)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(-520)]
+            set;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(-501)]
+        public virtual extern uint BackColor
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(-501)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(-501)]
+            set;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        public virtual extern bool XAspectRatio
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(1)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(1)]
+            set;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(2)]
+        public virtual extern bool XMute
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(2)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(2)]
+            set;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(3)]
+        public virtual extern bool XLoop
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(3)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(3)]
+            set;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(4)]
+        public virtual extern string XLicenseKey
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(4)]
+            [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(4)]
+            [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)]
+            set;
+        }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(5)]
+        public virtual extern int XEffectSpeed
+        {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(5)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
+            [System.Runtime.InteropServices.DispIdAttribute(5)]
+            set;
+        }
         
         /// <summary>
         /// With PreserveSig set, failures are not turned into exceptions from HRESULTs through the
@@ -876,5 +1026,26 @@ namespace MultiVideoPlayerLib
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall | System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)]
         [System.Runtime.InteropServices.DispIdAttribute(-552)]
         public virtual extern void AboutBox();
+        
+        [method: System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        public virtual extern event _DMultiVideoPlayerEvents_OnFinishEventHandler OnFinish;
+        
+        [method: System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        public virtual extern event _DMultiVideoPlayerEvents_OnPlayingEventHandler OnPlaying;
+        
+        [method: System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        public virtual extern event _DMultiVideoPlayerEvents_MouseUpEventHandler MouseUp;
+        
+        [method: System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        public virtual extern event _DMultiVideoPlayerEvents_MouseMoveEventHandler MouseMove;
+        
+        [method: System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        public virtual extern event _DMultiVideoPlayerEvents_MouseDownEventHandler MouseDown;
+        
+        [method: System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        public virtual extern event _DMultiVideoPlayerEvents_DblClickEventHandler DblClick;
+        
+        [method: System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+        public virtual extern event _DMultiVideoPlayerEvents_ClickEventHandler Click;
     }
 }
