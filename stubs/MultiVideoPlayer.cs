@@ -42,6 +42,8 @@ namespace MultiVideoPlayer
         private Bitmap overlay;
         private Rectangle overlayPlace;
         private int overlayAlpha;
+        private bool overlayFlipped;
+        private bool overlayMirrored;
         private bool overlayShown;
         private Action effectStep;
         private string text;
@@ -273,6 +275,8 @@ namespace MultiVideoPlayer
             {
                 overlay = new Bitmap(image);
             }
+            overlayFlipped = false;
+            overlayMirrored = false;
             overlayShown = true;
             UpdateOverlayBitmapParam(left, top, width, height, alpha);
         }
@@ -286,13 +290,13 @@ namespace MultiVideoPlayer
 
         public void FlipEffect()
         {
-            overlay?.RotateFlip(RotateFlipType.RotateNoneFlipY);
+            overlayFlipped = !overlayFlipped;
             Invalidate();
         }
 
         public void MirrorEffect()
         {
-            overlay?.RotateFlip(RotateFlipType.RotateNoneFlipX);
+            overlayMirrored = !overlayMirrored;
             Invalidate();
         }
 
@@ -387,7 +391,7 @@ namespace MultiVideoPlayer
             }
             if (overlay != null && overlayShown)
             {
-                DrawFaded(graphics, overlay, overlayPlace, overlayAlpha);
+                DrawFaded(graphics, overlay, overlayPlace, overlayAlpha, overlayFlipped, overlayMirrored);
             }
             if (text != null)
             {
@@ -423,24 +427,26 @@ namespace MultiVideoPlayer
                     string label = Path.GetFileName(shown.Path) + "  " + TimeText(Math.Min(position, shown.Duration)) + " / " + TimeText(shown.Duration);
                     frameGraphics.DrawString(label, Font, Brushes.White, 2, mark + 2);
                 }
-                if (layerFlipped[layer])
-                {
-                    frame.RotateFlip(RotateFlipType.RotateNoneFlipY);
-                }
-                if (layerMirrored[layer])
-                {
-                    frame.RotateFlip(RotateFlipType.RotateNoneFlipX);
-                }
-                DrawFaded(graphics, frame, place, layerAlpha[layer]);
+                DrawFaded(graphics, frame, place, layerAlpha[layer], layerFlipped[layer], layerMirrored[layer]);
             }
         }
 
-        private static void DrawFaded(Graphics graphics, Image image, Rectangle place, int alpha)
+        /// <summary>
+        /// Draws the image into the place at the alpha (0 to 100), turned over from top to bottom
+        /// where flipped and from left to right where mirrored.
+        /// </summary>
+        private static void DrawFaded(Graphics graphics, Image image, Rectangle place, int alpha, bool flipped, bool mirrored)
         {
+            int left = mirrored ? place.Right : place.Left;
+            int right = mirrored ? place.Left : place.Right;
+            int top = flipped ? place.Bottom : place.Top;
+            int bottom = flipped ? place.Top : place.Bottom;
+            Point[] corners = { new Point(left, top), new Point(right, top), new Point(left, bottom) };
             using (ImageAttributes attributes = new ImageAttributes())
             {
                 attributes.SetColorMatrix(new ColorMatrix { Matrix33 = alpha / 100f });
-                graphics.DrawImage(image, place, 0, 0, image.Width, image.Height, GraphicsUnit.Pixel, attributes);
+                attributes.SetWrapMode(System.Drawing.Drawing2D.WrapMode.TileFlipXY);
+                graphics.DrawImage(image, corners, new Rectangle(0, 0, image.Width, image.Height), GraphicsUnit.Pixel, attributes);
             }
         }
 
