@@ -138,10 +138,11 @@ namespace MultiVideoPlayer
             DateTime now = DateTime.Now;
             position += (now - lastTick).TotalSeconds * playbackRate;
             lastTick = now;
-            bool finished = position >= GetDuration() && !XLoop;
-            if (position >= GetDuration())
+            bool ended = position >= GetDuration();
+            bool finished = ended && !XLoop;
+            if (ended)
             {
-                position = XLoop ? 0 : GetDuration();
+                position = finished ? GetDuration() : 0;
             }
             if (finished)
             {
