@@ -122,8 +122,8 @@ namespace MultiVideoPlayerLib
             {
                 int index;
                 // If no handler was ever added since the last release, the list is null here.
-                // Count then throws before the loop starts.
-                int count = m_aEventSinkHelpers.Count;
+                // The count is then 0 and there is nothing to remove.
+                int count = ((m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count);
                 for (index = 0; (index < count); index = (index + 1))
                 {
                     _DMultiVideoPlayerEvents_SinkHelper sinkHelper = ((_DMultiVideoPlayerEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -157,7 +157,7 @@ namespace MultiVideoPlayerLib
                             }
                             m_ConnectionPoint = null;
                             // After this line the helper list is null until the next add_ call. A
-                            // remove_ call made in that window reads Count on a null list.
+                            // remove_ call made in that window finds nothing to remove.
                             m_aEventSinkHelpers = null;
                         }
                         // Only the first matching helper is removed. A handler that was added
@@ -206,7 +206,7 @@ namespace MultiVideoPlayerLib
             try
             {
                 int index;
-                int count = m_aEventSinkHelpers.Count;
+                int count = ((m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count);
                 for (index = 0; (index < count); index = (index + 1))
                 {
                     _DMultiVideoPlayerEvents_SinkHelper sinkHelper = ((_DMultiVideoPlayerEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -268,7 +268,7 @@ namespace MultiVideoPlayerLib
             try
             {
                 int index;
-                int count = m_aEventSinkHelpers.Count;
+                int count = ((m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count);
                 for (index = 0; (index < count); index = (index + 1))
                 {
                     _DMultiVideoPlayerEvents_SinkHelper sinkHelper = ((_DMultiVideoPlayerEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -330,7 +330,7 @@ namespace MultiVideoPlayerLib
             try
             {
                 int index;
-                int count = m_aEventSinkHelpers.Count;
+                int count = ((m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count);
                 for (index = 0; (index < count); index = (index + 1))
                 {
                     _DMultiVideoPlayerEvents_SinkHelper sinkHelper = ((_DMultiVideoPlayerEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -392,7 +392,7 @@ namespace MultiVideoPlayerLib
             try
             {
                 int index;
-                int count = m_aEventSinkHelpers.Count;
+                int count = ((m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count);
                 for (index = 0; (index < count); index = (index + 1))
                 {
                     _DMultiVideoPlayerEvents_SinkHelper sinkHelper = ((_DMultiVideoPlayerEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -454,7 +454,7 @@ namespace MultiVideoPlayerLib
             try
             {
                 int index;
-                int count = m_aEventSinkHelpers.Count;
+                int count = ((m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count);
                 for (index = 0; (index < count); index = (index + 1))
                 {
                     _DMultiVideoPlayerEvents_SinkHelper sinkHelper = ((_DMultiVideoPlayerEvents_SinkHelper)(m_aEventSinkHelpers[index]));
@@ -516,7 +516,7 @@ namespace MultiVideoPlayerLib
             try
             {
                 int index;
-                int count = m_aEventSinkHelpers.Count;
+                int count = ((m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count);
                 for (index = 0; (index < count); index = (index + 1))
                 {
                     _DMultiVideoPlayerEvents_SinkHelper sinkHelper = ((_DMultiVideoPlayerEvents_SinkHelper)(m_aEventSinkHelpers[index]));

@@ -26,6 +26,8 @@ namespace MultiVideoPlayerLib.Tests
                 _DMultiVideoPlayerEvents_ClickEventHandler second = () => calls.Add("second");
                 _DMultiVideoPlayerEvents_MouseDownEventHandler down = (button, shift, x, y) => calls.Add($"down {button} {shift} {x} {y}");
 
+                // Removing a handler that was never added does nothing, before the first add and after the last remove.
+                events.Click -= first;
                 events.Click += first;
                 events.Click += second;
                 events.MouseDown += down;
@@ -42,6 +44,7 @@ namespace MultiVideoPlayerLib.Tests
                 calls.Clear();
                 events.Click -= second;
                 events.MouseDown -= down;
+                events.Click -= second;
                 Raise(control, "OnClick", EventArgs.Empty);
                 Raise(control, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 3, 4, 0));
                 Assert.Empty(calls);
