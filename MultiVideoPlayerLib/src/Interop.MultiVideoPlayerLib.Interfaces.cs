@@ -3,14 +3,14 @@ namespace MultiVideoPlayerLib {
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// Dispatch-only interface (InterfaceType 2 is InterfaceIsIDispatch), so every call is resolved
+    /// Dispatch-only interface (InterfaceIsIDispatch), so every call is resolved
     /// through IDispatch by the DispId values below; changing a DispId calls a different method on
     /// the control rather than failing to compile.
     /// </summary>
     [ComImport()]
     [Guid("6AAA7559-E8CC-4CB0-B860-B730B8050F0E")]
-    [TypeLibType(((short)(4112)))]
-    [InterfaceType(((short)(2)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DMultiVideoPlayer {
         
         [DispId(-520)]
@@ -179,8 +179,8 @@ namespace MultiVideoPlayerLib {
     /// </summary>
     [ComImport()]
     [Guid("E2737842-9284-4746-963E-588E5D0E9320")]
-    [TypeLibType(((short)(4096)))]
-    [InterfaceType(((short)(2)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DMultiVideoPlayerEvents {
         
         /// <summary>
@@ -228,7 +228,7 @@ namespace MultiVideoPlayerLib {
     /// provider, which advises a sink on the control's connection point for each handler.
     /// </summary>
     [ComEventInterface(typeof(_DMultiVideoPlayerEvents), typeof(_DMultiVideoPlayerEvents_EventProvider))]
-    [TypeLibType(((short)(16)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public interface _DMultiVideoPlayerEvents_Event {
         
