@@ -642,7 +642,7 @@ namespace AxMultiVideoPlayerLib
                 // null.
                 cookie = new AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(MultiVideoPlayerLib._DMultiVideoPlayerEvents));
             }
-                catch (Exception e)
+                catch (Exception)
             {
             }
         }
@@ -655,7 +655,7 @@ namespace AxMultiVideoPlayerLib
                 // here too, so detaching never throws out of this method.
                 cookie.Disconnect();
             }
-                catch (Exception e)
+                catch (Exception)
             {
             }
         }
@@ -669,7 +669,7 @@ namespace AxMultiVideoPlayerLib
                 // instead of calling into the control.
                 ocx = ((MultiVideoPlayerLib._DMultiVideoPlayer)(this.GetOcx()));
             }
-                catch (Exception e)
+                catch (Exception)
             {
             }
         }

@@ -40,7 +40,6 @@ namespace MultiVideoPlayerLib
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.UCOMIConnectionPoint tempConnectionPoint = null;
             // This is the interface id of the event source that the connection point lookup needs.
             // The byte order follows the Guid(byte[]) constructor, which expects exactly 16 bytes.
             System.Guid tmpGuid = new System.Guid(new byte[] {
@@ -63,8 +62,7 @@ namespace MultiVideoPlayerLib
             // This asks the component's container for the connection point that matches the event
             // interface id built just above. Init only succeeds if the container passed to the
             // constructor exposes that interface.
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-            m_ConnectionPoint = tempConnectionPoint;
+            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out m_ConnectionPoint);
             // The list is created fresh on every Init. It holds one sink helper for each
             // subscribed handler, in the order the handlers were added.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
