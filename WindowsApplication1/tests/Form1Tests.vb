@@ -224,15 +224,20 @@ Public Class Form1Tests
     ''' </summary>
     Private Function Browse(button As String, path As String) As String
         Dim fileType As String = Nothing
+        Dim inFolder = path Is Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Open")
                                    If dialog Is Nothing Then Return
-                                   timer.Stop()
                                    Dim boxes = AllControls(dialog).OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox))
-                                   fileType = boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).Text
-                                   boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                                   AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = If(path Is Nothing, "Cancel", "Open")).PerformClick()
+                                   Dim open = AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = If(path Is Nothing, "Cancel", "Open"))
+                                   If fileType Is Nothing Then fileType = boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).Text
+                                   ' The file's folder first, as a user goes there: where the folder the dialog opens in
+                                   ' is gone, Mono refuses a file name.
+                                   boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = If(inFolder, path, IO.Path.GetDirectoryName(path))
+                                   If inFolder Then timer.Stop()
+                                   inFolder = True
+                                   open.PerformClick()
                                End Sub
         timer.Start()
         Click(button)
