@@ -230,14 +230,13 @@ Public Class Form1Tests
                                    Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Open")
                                    If dialog Is Nothing Then Return
                                    Dim boxes = AllControls(dialog).OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox))
-                                   Dim open = AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = If(path Is Nothing, "Cancel", "Open"))
                                    If fileType Is Nothing Then fileType = boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).Text
                                    ' The file's folder first, as a user goes there: where the folder the dialog opens in
                                    ' is gone, Mono refuses a file name.
                                    boxes.First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = If(inFolder, path, IO.Path.GetDirectoryName(path))
                                    If inFolder Then timer.Stop()
                                    inFolder = True
-                                   open.PerformClick()
+                                   AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = If(path Is Nothing, "Cancel", "Open")).PerformClick()
                                End Sub
         timer.Start()
         Click(button)
